@@ -1,0 +1,13 @@
+namespace LearnhelperFileExtension.My {
+    
+    
+    [global::System.ComponentModel.EditorBrowsableAttribute(global::System.ComponentModel.EditorBrowsableState.Never)]
+    [global::System.CodeDom.Compiler.GeneratedCodeAttribute("MyTemplate", "10.0.0.0")]
+    internal class MyApplication : global::Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase {
+        
+        [global::System.Diagnostics.DebuggerStepThroughAttribute()]   
+        public MyApplication() : 
+                base(global::Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows) {
+        }
+    }
+}
