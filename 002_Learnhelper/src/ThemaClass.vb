@@ -85,7 +85,7 @@ Public Class ThemaClass
             ' Variabele Zeilenformate lesen
             '---------------------------------------------------------
             letzte = ""
-            If Strings(1).Substring(0, 1) = """" Then letzte = """"
+            If Strings(Strings.Length - 1).Substring(0, 1) = """" Then letzte = """"
             '-------------------------------------------------
             ' die Werte den listen zuweisen
             '-------------------------------------------------
@@ -193,7 +193,7 @@ Public Class ThemaClass
             ' Vorherige Datei löschen
             '------------------------------------------------
             If My.Computer.FileSystem.FileExists(My.Settings.FileLocation & "\" & Thema & "IrStat.lhstat") Then My.Computer.FileSystem.DeleteFile(My.Settings.FileLocation & "\" & Thema & "IrStat.lhstat")
-            My.Computer.FileSystem.CopyFile(My.Settings.FileLocation & "\" & ThemaName & "IrStat.lhstat", My.Settings.FileLocation & "\" & Thema & "IrStat.lhstat", True)
+            If My.Computer.FileSystem.FileExists(My.Settings.FileLocation & "\" & ThemaName & "IrStat.lhstat") Then My.Computer.FileSystem.CopyFile(My.Settings.FileLocation & "\" & ThemaName & "IrStat.lhstat", My.Settings.FileLocation & "\" & Thema & "IrStat.lhstat", True)
         End If
         '------------------------------------------------
         ' leere Einträge entfernen

@@ -7,7 +7,7 @@ namespace LearnhelperFileExtension.My {
         
         [global::System.Diagnostics.DebuggerStepThroughAttribute()]   
         public MyApplication() : 
-                base(global::Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows) {
+                base() {
         }
     }
 }

@@ -1,0 +1,41 @@
+Imports System.Threading
+
+''' <summary>
+''' Gives each test a new, empty topic folder, and starts the stand-in server once on a port of
+''' its own, with the server settings pointed at it.
+''' </summary>
+Public Module Setup
+    Public Const Port As Integer = 8799
+    Public ReadOnly ServerData As String = Path.Combine(Path.GetTempPath(), "LearnhelperTestServer")
+    Private Server As StandInServer.Server
+
+    Public Function Folder() As String
+        If Server Is Nothing Then
+            If Directory.Exists(ServerData) Then Directory.Delete(ServerData, True)
+            Server = New StandInServer.Server(ServerData, Port)
+            Server.Start()
+            My.Settings.UpdateServer = My.Settings.UpdateServer.Replace("8765", Port)
+            My.Settings.StatisticServer = My.Settings.StatisticServer.Replace("8765", Port)
+            My.Settings.StoreServer = My.Settings.StoreServer.Replace("8765", Port)
+            My.Settings.BriefingServer = My.Settings.BriefingServer.Replace("8765", Port)
+            My.Settings.FeedbackServer = My.Settings.FeedbackServer.Replace("8765", Port)
+        End If
+        My.Settings.FileLocation = Path.Combine(Path.GetTempPath(), "LearnhelperTest" & Now.Ticks)
+        Directory.CreateDirectory(My.Settings.FileLocation)
+        Return My.Settings.FileLocation
+    End Function
+
+    ''' <summary>Writes a topic file into the topic folder.</summary>
+    Public Sub WriteTopic(Name As String, ParamArray Lines As String())
+        File.WriteAllText(Path.Combine(My.Settings.FileLocation, Name & ".lh"), String.Join(vbCrLf, Lines))
+    End Sub
+
+    ''' <summary>Waits until Condition holds, at most Seconds.</summary>
+    Public Sub WaitUntil(Condition As Func(Of Boolean), Optional Seconds As Integer = 20)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        While Not Condition() AndAlso Now < Until
+            Thread.Sleep(50)
+        End While
+        Assert.True(Condition())
+    End Sub
+End Module

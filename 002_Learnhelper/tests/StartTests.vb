@@ -1,0 +1,19 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub StartWithConsentCreatesTopicFolderAndStatisticsFiles()
+        Setup.Folder()
+        My.Settings.FileLocation = Path.Combine(My.Settings.FileLocation, "Themen")
+        My.Settings.StatAccepted = True
+        Using Dialogs As New Dialogs, Window As New Main
+            Window.Show()
+            Window.Close()
+        End Using
+        Dim Header = Function(Name As String) File.ReadAllLines(Path.Combine(My.Settings.FileLocation, Name))(0).Trim(ChrW(&HFEFF))
+        Assert.Equal("""Datum / Zeit"";""Thema"";""Modus"";""Richtig"";""Gesamt"";""Prozentsatz"";""Note"";""Dauer"";""Kommentar""", Header(My.Settings.StatFileName))
+        Assert.Equal("""Datum / Zeit"";""Entry""", Header(My.Settings.MixedStatFileName))
+        Assert.StartsWith("""Date / Time"";""App-Version"";""Fullscreen""", Header(My.Settings.OptionStatFileName))
+        Assert.Equal(2, File.ReadAllLines(Path.Combine(My.Settings.FileLocation, My.Settings.OptionStatFileName)).Length)
+    End Sub
+
+End Class
