@@ -27,11 +27,17 @@ Public Class Dialogs
         While Running
             Try
                 For Each Window As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not Window.Visible Then
-                        Handled.Remove(Window)
-                    ElseIf Window.IsHandleCreated AndAlso Handled.Add(Window) Then
-                        Window.BeginInvoke(New Action(Sub() Answer_(Window)))
-                    End If
+                    SyncLock Handled
+                        If Window.Visible AndAlso Window.IsHandleCreated AndAlso Handled.Add(Window) Then
+                            ' A window shown again after closing is answered again.
+                            AddHandler Window.FormClosed, Sub()
+                                                              SyncLock Handled
+                                                                  Handled.Remove(Window)
+                                                              End SyncLock
+                                                          End Sub
+                            Window.BeginInvoke(New Action(Sub() Answer_(Window)))
+                        End If
+                    End SyncLock
                 Next
             Catch ex As InvalidOperationException
             End Try
@@ -51,7 +57,7 @@ Public Class Dialogs
         End If
     End Sub
 
-    ''' <summary>Waits until a message box whose text contains Part was shown.</summary>
+    ''' <summary>Waits until a message box whose text contains Part was shown, handling this thread's window messages.</summary>
     Public Function WaitFor(Part As String, Optional Seconds As Integer = 20) As String
         Dim Until As Date = Now.AddSeconds(Seconds)
         While Now < Until
@@ -59,7 +65,8 @@ Public Class Dialogs
                 Dim Found = Texts.FirstOrDefault(Function(t) t.Contains(Part))
                 If Found IsNot Nothing Then Return Found
             End SyncLock
-            Thread.Sleep(50)
+            Application.DoEvents()
+            Thread.Sleep(20)
         End While
         Throw New TimeoutException("No message containing """ & Part & """, only: " & String.Join(" | ", Texts))
     End Function

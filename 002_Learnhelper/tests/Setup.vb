@@ -30,12 +30,32 @@ Public Module Setup
         File.WriteAllText(Path.Combine(My.Settings.FileLocation, Name & ".lh"), String.Join(vbCrLf, Lines))
     End Sub
 
-    ''' <summary>Waits until Condition holds, at most Seconds.</summary>
+    ''' <summary>Shows a new main window, with consent given, as the program starts it.</summary>
+    Public Function StartMain() As Main
+        My.Settings.StatAccepted = True
+        StartMain = New Main
+        StartMain.Show()
+    End Function
+
+    ''' <summary>Waits until Condition holds, at most Seconds, handling this thread's window messages.</summary>
     Public Sub WaitUntil(Condition As Func(Of Boolean), Optional Seconds As Integer = 20)
         Dim Until As Date = Now.AddSeconds(Seconds)
         While Not Condition() AndAlso Now < Until
-            Thread.Sleep(50)
+            Application.DoEvents()
+            Thread.Sleep(20)
         End While
         Assert.True(Condition())
+    End Sub
+
+    ''' <summary>Waits for the worker thread that Owner keeps in its field Name to end.</summary>
+    Public Sub JoinThread(Owner As Object, Name As String)
+        Dim Worker = CType(Owner.GetType().GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Owner), Thread)
+        If Worker IsNot Nothing Then Assert.True(Worker.Join(20000))
+    End Sub
+
+    ''' <summary>Answers a file dialog with FileName, as a user types it and clicks Save or Open.</summary>
+    Public Sub ChooseFile(Window As Form, FileName As String)
+        Window.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+        Window.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
     End Sub
 End Module

@@ -4,9 +4,7 @@ Public Class StartTests
     Public Sub StartWithConsentCreatesTopicFolderAndStatisticsFiles()
         Setup.Folder()
         My.Settings.FileLocation = Path.Combine(My.Settings.FileLocation, "Themen")
-        My.Settings.StatAccepted = True
-        Using Dialogs As New Dialogs, Window As New Main
-            Window.Show()
+        Using Dialogs As New Dialogs, Window = Setup.StartMain()
             Window.Close()
         End Using
         Dim Header = Function(Name As String) File.ReadAllLines(Path.Combine(My.Settings.FileLocation, Name))(0).Trim(ChrW(&HFEFF))
@@ -14,6 +12,17 @@ Public Class StartTests
         Assert.Equal("""Datum / Zeit"";""Entry""", Header(My.Settings.MixedStatFileName))
         Assert.StartsWith("""Date / Time"";""App-Version"";""Fullscreen""", Header(My.Settings.OptionStatFileName))
         Assert.Equal(2, File.ReadAllLines(Path.Combine(My.Settings.FileLocation, My.Settings.OptionStatFileName)).Length)
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsKeepSetAndDefaultValues()
+        Setup.Folder()
+        My.Settings.LHJumpMax = 7
+        My.Settings.Save()
+        My.Settings.Reload()
+        Assert.Equal(7, My.Settings.LHJumpMax)
+        Assert.Equal("Statistic.lhstat", My.Settings.StatFileName)
+        Assert.Equal(20, My.Settings.TestModeQuestionCount)
     End Sub
 
 End Class
