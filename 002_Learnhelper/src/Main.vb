@@ -242,7 +242,7 @@ Public Class Main
         End If
         If Name = "" Then
             ' The suggested name is the file name with ".lh" and ".csv" removed.
-            Name = InputBox("Name des Themas?",, Path.Split("\").Last.Replace(".lh", "").Replace(".csv", ""))
+            Name = InputBox("Name des Themas?",, Path.Split("\"c, "/"c).Last.Replace(".lh", "").Replace(".csv", ""))
         End If
         If Name <> "" Then
             'Wenn die lh-Datei bereits vorhanden ist

@@ -8,6 +8,8 @@ Public Module Setup
     Public Const Port As Integer = 8799
     Public ReadOnly ServerData As String = Path.Combine(Path.GetTempPath(), "LearnhelperTestServer")
     Private Server As StandInServer.Server
+    ' tests/bin/CONFIG/net48 -> the checkout
+    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
 
     Public Function Folder() As String
         If Server Is Nothing Then
