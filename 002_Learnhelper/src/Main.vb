@@ -162,7 +162,7 @@ Public Class Main
                 ThemaClass.Speichern(tmpThema, True, True)
 
 
-                My.Computer.FileSystem.MoveFile(My.Settings.FileLocation & "\" & tmpThema & ".lh", SaveFileDialog1.FileName)
+                My.Computer.FileSystem.MoveFile(My.Settings.FileLocation & "\" & tmpThema & ".lh", SaveFileDialog1.FileName, True)
             End If
         End If
     End Sub

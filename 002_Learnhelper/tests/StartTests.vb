@@ -16,13 +16,20 @@ Public Class StartTests
 
     <Fact>
     Public Sub SavedSettingsKeepSetAndDefaultValues()
-        Setup.Folder()
-        My.Settings.LHJumpMax = 7
-        My.Settings.Save()
-        My.Settings.Reload()
-        Assert.Equal(7, My.Settings.LHJumpMax)
-        Assert.Equal("Statistic.lhstat", My.Settings.StatFileName)
-        Assert.Equal(20, My.Settings.TestModeQuestionCount)
+        ' Saved into no settings file yet, after reading one value only, as the consent prompt does
+        ' at the first start.
+        For Each Company In Directory.GetDirectories(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+            For Each SettingsFolder In Directory.GetDirectories(Company, "Learnhelper.Tests*")
+                Directory.Delete(SettingsFolder, True)
+            Next
+        Next
+        Dim First As New My.MySettings
+        First.LHJumpMax = First.LHJumpMax + 1
+        First.Save()
+        Dim Next_ As New My.MySettings
+        Assert.Equal(First.LHJumpMax, Next_.LHJumpMax)
+        Assert.Equal("Statistic.lhstat", Next_.StatFileName)
+        Assert.Equal(20, Next_.TestModeQuestionCount)
     End Sub
 
 End Class

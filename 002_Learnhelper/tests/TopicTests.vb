@@ -29,10 +29,12 @@ Public Class TopicTests
     Public Sub ExportWritesTheTopicWithoutMetaLine()
         Dim Folder = Setup.Folder()
         Setup.WriteTopic("Tiere", "<Meta><Author>A</Author></Meta>", """Frage"";""Antwort""", """Hund"";""dog""")
+        ' The chosen file exists already; the user agrees to overwrite it.
         Dim Target = Path.Combine(Path.GetTempPath(), "Export" & Now.Ticks & ".csv")
+        File.WriteAllText(Target, "alt")
         Using Dialogs As New Dialogs(Sub(w)
                                          If TypeOf w Is AuswahlThema Then CType(w, AuswahlThema).OK() Else Setup.ChooseFile(w, Target)
-                                     End Sub), Main = Setup.StartMain()
+                                     End Sub) With {.Answer = MsgBoxResult.Ok}, Main = Setup.StartMain()
             Main.ExportierenToolStripMenuItem.PerformClick()
         End Using
         Assert.Equal("""Frage"";""Antwort""" & vbCrLf & """Hund"";""dog""" & vbCrLf, File.ReadAllText(Target))
