@@ -20,6 +20,9 @@ Public Class Main
     End Sub
 
     Private Sub Main_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again whenever ShowInTaskbar changes (StarteAbfrage, Bearbeiten); the
+        ' start runs once.
+        If UpdateServer IsNot Nothing Then Exit Sub
         ' Consent is required to use the program. Declining closes the form and leaves Load before
         ' any server object is created or any file is touched.
         If My.Settings.StatAccepted = False Then

@@ -15,6 +15,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartRunsOnceWhenTheWindowHidesForTheEditor()
+        Setup.Folder()
+        Setup.WriteTopic("Tiere", """Frage"";""Antwort""", """Hund"";""dog""")
+        Dim Release = Path.Combine(Setup.ServerData, "update", "release.txt")
+        Directory.CreateDirectory(Path.GetDirectoryName(Release))
+        File.WriteAllText(Release, New Version(My.Application.Info.Version.Major + 1, 0).ToString)
+        Using Dialogs As New Dialogs(Sub(w)
+                                         If TypeOf w Is AuswahlThema Then CType(w, AuswahlThema).OK() Else w.Close()
+                                     End Sub), Main = Setup.StartMain()
+            Dialogs.WaitFor("Es ist ein Update verfügbar.")
+            Main.BearbeitenToolStripMenuItem.PerformClick()
+            Dim Until = Now.AddSeconds(1.5)
+            Setup.WaitUntil(Function() Now > Until)
+            Assert.Single(Dialogs.Texts, Function(t) t.StartsWith("Es ist ein Update verfügbar."))
+        End Using
+        File.Delete(Release)
+    End Sub
+
+    <Fact>
     Public Sub SavedSettingsKeepSetAndDefaultValues()
         ' Saved into no settings file yet, after reading one value only, as the consent prompt does
         ' at the first start.
