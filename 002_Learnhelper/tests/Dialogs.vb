@@ -14,7 +14,9 @@ Public Class Dialogs
     Public ReadOnly Texts As New List(Of String)
     Public Answer As MsgBoxResult = MsgBoxResult.No
     Private ReadOnly Handle As Action(Of Form)
-    Private ReadOnly Handled As New HashSet(Of Form)
+    ' When each shown window was last answered, and the message boxes already recorded.
+    Private ReadOnly Handled As New Dictionary(Of Form, Date)
+    Private ReadOnly Recorded As New HashSet(Of Form)
     Private Running As Boolean = True
 
     Public Sub New(Optional Handle As Action(Of Form) = Nothing)
@@ -28,13 +30,18 @@ Public Class Dialogs
             Try
                 For Each Window As Form In Application.OpenForms.Cast(Of Form).ToList()
                     SyncLock Handled
-                        If Window.Visible AndAlso Window.IsHandleCreated AndAlso Handled.Add(Window) Then
-                            ' A window shown again after closing is answered again.
-                            AddHandler Window.FormClosed, Sub()
-                                                              SyncLock Handled
-                                                                  Handled.Remove(Window)
-                                                              End SyncLock
-                                                          End Sub
+                        ' A window still open two seconds after its answer (one answered before
+                        ' its dialog loop ran) is answered again.
+                        If Window.Visible AndAlso Window.IsHandleCreated AndAlso (Not Handled.ContainsKey(Window) OrElse Handled(Window) < Now.AddSeconds(-2)) Then
+                            If Not Handled.ContainsKey(Window) Then
+                                ' A window shown again after it was hidden is answered again.
+                                AddHandler Window.VisibleChanged, Sub()
+                                                                      SyncLock Handled
+                                                                          If Not Window.Visible Then Handled.Remove(Window)
+                                                                      End SyncLock
+                                                                  End Sub
+                            End If
+                            Handled(Window) = Now
                             Window.BeginInvoke(New Action(Sub() Answer_(Window)))
                         End If
                     End SyncLock
@@ -46,10 +53,11 @@ Public Class Dialogs
     End Sub
 
     Private Sub Answer_(Window As Form)
+        If Not Window.Visible Then Exit Sub
         Dim MessageText = Window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If MessageText IsNot Nothing Then
             SyncLock Texts
-                Texts.Add(CStr(MessageText.GetValue(Window)))
+                If Recorded.Add(Window) Then Texts.Add(CStr(MessageText.GetValue(Window)))
             End SyncLock
             Window.DialogResult = CType(Answer, DialogResult)
         ElseIf Handle IsNot Nothing AndAlso Not TypeOf Window Is Learnhelper.Main Then

@@ -25,12 +25,17 @@ Public Class StartTests
                                          If TypeOf w Is AuswahlThema Then CType(w, AuswahlThema).OK() Else w.Close()
                                      End Sub), Main = Setup.StartMain()
             Dialogs.WaitFor("Es ist ein Update verfügbar.")
-            Main.BearbeitenToolStripMenuItem.PerformClick()
-            Dim Until = Now.AddSeconds(1.5)
+            ' An update check that an earlier test's window started may answer too; counted after it.
+            Dim Until = Now.AddSeconds(1)
             Setup.WaitUntil(Function() Now > Until)
-            Assert.Single(Dialogs.Texts, Function(t) t.StartsWith("Es ist ein Update verfügbar."))
+            Dim Updates = Function() Dialogs.Texts.Where(Function(t) t.StartsWith("Es ist ein Update verfügbar.")).Count()
+            Dim Before = Updates()
+            Main.BearbeitenToolStripMenuItem.PerformClick()
+            Until = Now.AddSeconds(1.5)
+            Setup.WaitUntil(Function() Now > Until)
+            File.Delete(Release)
+            Assert.Equal(Before, Updates())
         End Using
-        File.Delete(Release)
     End Sub
 
     <Fact>
