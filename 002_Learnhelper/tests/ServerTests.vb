@@ -73,6 +73,9 @@ Public Class ServerTests
             Setup.WaitUntil(Function() Listed)
             Assert.Equal({"Rechnen", "Rechnen Neu"}, Store.Products)
             Assert.Contains("Kopfrechnen", Store.Descriptions("Rechnen Neu"))
+            Store.DownloadProduct("Rechnen Neu")
+            Setup.JoinThread(Store, "StoreThread")
+            Assert.Equal(File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen.lh")), File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen Neu.lh")))
             Dialogs.WaitFor("erfolgreich hochgeladen")
         End Using
     End Sub

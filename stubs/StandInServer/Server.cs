@@ -73,7 +73,7 @@ namespace StandInServer
 
         private void Handle(HttpListenerRequest request, HttpListenerResponse response)
         {
-            string path = request.Url.AbsolutePath.Trim('/');
+            string path = Uri.UnescapeDataString(request.Url.AbsolutePath).Trim('/');
             var query = request.QueryString;
             Console.WriteLine(request.HttpMethod + " " + request.Url);
             if (path == "update")
