@@ -1,23 +1,17 @@
 Public Class ServerTests
 
-    Private Shared Sub WriteServerFile(Name As String, Text As String)
-        Dim FileName = Path.Combine(Setup.ServerData, Name)
-        Directory.CreateDirectory(Path.GetDirectoryName(FileName))
-        File.WriteAllText(FileName, Text)
-    End Sub
-
     <Fact>
     Public Sub UpdateCheckFindsNewerReleaseAndReportsCurrentOne()
         Setup.Folder()
         Dim Current = My.Application.Info.Version
         Dim Server As New UpdateCheck
         Using Dialogs As New Dialogs
-            WriteServerFile("update/release.txt", New Version(Current.Major + 1, 0).ToString & vbLf & "Neue Abfragen")
+            Setup.WriteServerFile("update/release.txt", New Version(Current.Major + 1, 0).ToString & vbLf & "Neue Abfragen")
             Server.CheckUpdates(True)
             Assert.Contains("Neue Abfragen", Dialogs.WaitFor("Es ist ein Update verfügbar."))
             Setup.JoinThread(Server, "UpdateThread")
 
-            WriteServerFile("update/release.txt", Current.ToString)
+            Setup.WriteServerFile("update/release.txt", Current.ToString)
             Server.CheckUpdates(True)
             Dialogs.WaitFor("Sie verwenden die neuste Version.")
         End Using
@@ -41,11 +35,11 @@ Public Class ServerTests
     <Fact>
     Public Sub StoreListsByCategoryDownloadsAndTakesUploads()
         Setup.Folder()
-        WriteServerFile("store/products.xml", "<Products>" &
+        Setup.WriteServerFile("store/products.xml", "<Products>" &
             "<Product file='a.lh' name='Rechnen' author='Ben' description='Einmaleins' country='Deutschland' school='Grundschule' level='2' subject='Mathematik' />" &
             "<Product file='b.lh' name='Tiere' author='Anna' description='Tiernamen' country='Deutschland' school='Gymnasium' level='5' subject='Englisch' />" &
             "</Products>")
-        WriteServerFile("store/a.lh", """Frage"";""Antwort""" & vbCrLf & """2 + 2"";""4""")
+        Setup.WriteServerFile("store/a.lh", """Frage"";""Antwort""" & vbCrLf & """2 + 2"";""4""")
         Dim Store As New Store With {.Country = "", .School = "", .Level = "", .Subject = "Mathematik"}
         Dim Listed As Boolean
         AddHandler Store.GotCategories, Sub() Listed = True
@@ -84,8 +78,8 @@ Public Class ServerTests
     Public Sub BriefingIsShownOnceAndSetsTheInterval()
         Setup.Folder()
         Dim Id = "b" & Now.Ticks
-        WriteServerFile("briefings/" & Id & ".txt", "Neue Themen im Store")
-        WriteServerFile("briefings/interval.txt", "1500")
+        Setup.WriteServerFile("briefings/" & Id & ".txt", "Neue Themen im Store")
+        Setup.WriteServerFile("briefings/interval.txt", "1500")
         Using Dialogs As New Dialogs, Main = Setup.StartMain()
             Dialogs.WaitFor("Neue Themen im Store")
             Setup.WaitUntil(Function() Main.Timer1.Interval = 1500)

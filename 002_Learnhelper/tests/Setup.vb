@@ -32,6 +32,13 @@ Public Module Setup
         File.WriteAllText(Path.Combine(My.Settings.FileLocation, Name & ".lh"), String.Join(vbCrLf, Lines))
     End Sub
 
+    ''' <summary>Writes a file into the stand-in server's data folder and returns its path.</summary>
+    Public Function WriteServerFile(Name As String, Text As String) As String
+        WriteServerFile = Path.Combine(ServerData, Name)
+        Directory.CreateDirectory(Path.GetDirectoryName(WriteServerFile))
+        File.WriteAllText(WriteServerFile, Text)
+    End Function
+
     ''' <summary>Shows a new main window, with consent given, as the program starts it.</summary>
     Public Function StartMain() As Main
         My.Settings.StatAccepted = True
