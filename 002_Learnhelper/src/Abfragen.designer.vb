@@ -251,7 +251,7 @@ Partial Class Abfragen
         '
         Me.AcceptButton = Me.Button3
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.Button3
         Me.ClientSize = New System.Drawing.Size(490, 328)
         Me.Controls.Add(Me.ProgressBar1)

@@ -88,6 +88,7 @@ Public Class Abfragen
 
         Duration = 0
         DurationQuestion = 0
+        VorzeitigBeendet = True
         TextBox1.BackColor = Color.White
         TimerTK.Enabled = True
 

@@ -46,7 +46,7 @@ Public Class Main
 
         ' With no location stored, topics and statistics go to a folder named after the
         ' application title under My Documents.
-        If My.Settings.FileLocation = "" Then My.Settings.FileLocation = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & My.Application.Info.Title
+        If My.Settings.FileLocation = "" Then My.Settings.FileLocation = My.Computer.FileSystem.CombinePath(My.Computer.FileSystem.SpecialDirectories.MyDocuments, My.Application.Info.Title)
         If My.Computer.FileSystem.DirectoryExists(My.Settings.FileLocation) = False Then My.Computer.FileSystem.CreateDirectory(My.Settings.FileLocation)
 
         ' "none" is the stored placeholder for "no author set" and is replaced by the current
@@ -110,7 +110,7 @@ Public Class Main
             Else
                 ' The topic name is the file name without ".lh", e.g. "...\Learnhelper\Math.lh"
                 ' gives "Math". Replace removes every ".lh" in the name, not just the extension.
-                tmpThema = My.Application.CommandLineArgs(0).Split("\").Last.Replace(".lh", "")
+                tmpThema = My.Application.CommandLineArgs(0).Split("\"c, "/"c).Last.Replace(".lh", "")
                 If tmpThema <> "" Then StarteAbfrage(False, 0, tmpThema)
             End If
         End If

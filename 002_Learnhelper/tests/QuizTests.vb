@@ -10,9 +10,9 @@ Public Class QuizTests
     ''' <summary>
     ''' Handles the quiz's windows as a user does: picks the first topic, asks in the reversed
     ''' direction, and answers every question, the first Wrong ones wrongly. Asked collects the
-    ''' questions in order.
+    ''' questions in order; once it holds Count, the quiz is closed.
     ''' </summary>
-    Private Shared Function Answering(Answers As Dictionary(Of String, String), Wrong As Integer, Asked As List(Of String), Optional Before As Action(Of Abfragen) = Nothing) As Action(Of Form)
+    Private Shared Function Answering(Answers As Dictionary(Of String, String), Wrong As Integer, Asked As List(Of String), Optional Before As Action(Of Abfragen) = Nothing, Optional Count As Integer = Integer.MaxValue) As Action(Of Form)
         Return Sub(w)
                    If TypeOf w Is AuswahlThema Then
                        CType(w, AuswahlThema).OK()
@@ -24,7 +24,7 @@ Public Class QuizTests
                        Dim Done As Boolean
                        AddHandler Quiz.FormClosing, Sub() Done = True
                        If Before IsNot Nothing Then Before(Quiz)
-                       While Not Done
+                       While Not Done AndAlso Asked.Count < Count
                            Dim Question = Quiz.TextBox1.Text.Split({vbNewLine}, StringSplitOptions.None)(0)
                            Asked.Add(Question)
                            Dim Right = If(Answers.ContainsKey(Question), Answers(Question), Answers.First(Function(p) p.Value = Question).Key)
@@ -37,6 +37,7 @@ Public Class QuizTests
                            End If
                            Quiz.Button1.PerformClick()
                        End While
+                       If Not Done Then Quiz.Close()
                    End If
                End Sub
     End Function
@@ -60,6 +61,30 @@ Public Class QuizTests
         Assert.Matches("^""[^""]+"";""Mathe"";""Normal - Normal"";""6"";""6"";""100"";""6"";""0:0:\d+"";""Vollständiger Durchlauf""$", LastStatRow())
         Assert.True(File.Exists(Path.Combine(My.Settings.FileLocation, "MatheIrStat.lhstat")))
         Assert.Equal(6, My.Settings.LHJumpMax)
+    End Sub
+
+    <Fact>
+    Public Sub TypedQuizShowsTheAnswerBoxBetweenQuestionAndResult()
+        Setup.Folder()
+        Dim Apart As Boolean
+        Dim Measure As Action(Of Abfragen) = Sub(Quiz) Apart = Quiz.TextBox1.Bottom <= Quiz.TextBox2.Top AndAlso Quiz.TextBox2.Bottom <= Quiz.TextBox3.Top
+        Using Dialogs As New Dialogs(Answering(WriteQuiz("Chemie", 3), 0, New List(Of String), Measure, 0)) With {.Answer = MsgBoxResult.Yes}, Main = Setup.StartMain()
+            Main.NormalToolStripMenuItem1.PerformClick()
+        End Using
+        Assert.True(Apart)
+    End Sub
+
+    <Fact>
+    Public Sub QuizEndedEarlyAfterACompleteOneIsRecordedAsEndedEarly()
+        Setup.Folder()
+        ' Alle-Einmal asks all 7 questions; the Normal quiz after it is closed after 6 answers.
+        Using Dialogs As New Dialogs(Answering(WriteQuiz("Physik", 7), 0, New List(Of String), Count:=13)) With {.Answer = MsgBoxResult.Yes}, Main = Setup.StartMain()
+            Main.NormalToolStripMenuItem3.PerformClick()
+            Assert.EndsWith("""Vollständiger Durchlauf""", LastStatRow())
+            Main.NormalToolStripMenuItem1.PerformClick()
+            Dialogs.WaitFor("Wirklich beenden?")
+        End Using
+        Assert.Matches("""Normal - Normal"";""6"";""6"";.*""Vorzeitig beendet""$", LastStatRow())
     End Sub
 
     <Fact>

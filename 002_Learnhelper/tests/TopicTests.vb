@@ -26,6 +26,20 @@ Public Class TopicTests
     End Sub
 
     <Fact>
+    Public Sub ImportKnowsATopicInTheFirstStartsFolderByItsOrdinaryPath()
+        Setup.Folder()
+        My.Settings.FileLocation = ""
+        Dim Topic = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), My.Application.Info.Title, "Erstes" & Now.Ticks & ".lh")
+        Using Dialogs As New Dialogs(Sub(w) w.DialogResult = DialogResult.OK) With {.Answer = MsgBoxResult.Yes}, Main = Setup.StartMain()
+            File.WriteAllText(Topic, """Frage"";""Antwort""" & vbCrLf & """Hund"";""dog""")
+            Main.Import(Topic)
+            Dialogs.WaitFor("Die Datei wurde bereits importiert.")
+        End Using
+        Assert.Equal("""Frage"";""Antwort""" & vbCrLf & """Hund"";""dog""", File.ReadAllText(Topic))
+        File.Delete(Topic)
+    End Sub
+
+    <Fact>
     Public Sub ExportWritesTheTopicWithoutMetaLine()
         Dim Folder = Setup.Folder()
         Setup.WriteTopic("Tiere", "<Meta><Author>A</Author></Meta>", """Frage"";""Antwort""", """Hund"";""dog""")
