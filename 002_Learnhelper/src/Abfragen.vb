@@ -241,7 +241,7 @@ Public Class Abfragen
             Case 1
                 MsgBox("Noch " & (Thema.Fragen.Count - Gesamt) & " Fragen")
             Case 2
-                MsgBox("Noch " & (My.Settings.TestModeQuestionCount - Gesamt) & " Fragen")
+                MsgBox("Noch " & (Math.Min(My.Settings.TestModeQuestionCount, Thema.Fragen.Count) - Gesamt) & " Fragen")
         End Select
     End Sub
 
@@ -260,7 +260,7 @@ Public Class Abfragen
         If Now.Month = 12 And Now.Day >= 23 And Now.Day <= 26 And Not Me.Text.EndsWith("!") Then
             Me.Text = Me.Text & " - Merry Christmas!"
         End If
-        If (Now.Month = 12 And Now.Day = 31) Or (Now.Month = 1 And Now.Day = 1) And Not Me.Text.EndsWith("!") Then
+        If ((Now.Month = 12 And Now.Day = 31) Or (Now.Month = 1 And Now.Day = 1)) And Not Me.Text.EndsWith("!") Then
             Me.Text = Me.Text & " - Happy New Year!"
         End If
     End Sub
@@ -340,9 +340,9 @@ Public Class Abfragen
         DurationQuestion = 0
         TextBox1.BackColor = Color.White
 
-        ' This restarts the time-limit bar. Its Step is 1 and its Maximum is TimeLimitAmount, so
-        ' it fills in one step per second.
-        ProgressBar1.Value = 1
+        ' This empties the time-limit bar. Its Step is 1 and its Maximum is TimeLimitAmount, so
+        ' it fills in one step per second and is full when the time runs out.
+        ProgressBar1.Value = 0
 
         Gesamt += 1
         ' Gesamt already counts the answer just given. Mode 0 continues while questions are still

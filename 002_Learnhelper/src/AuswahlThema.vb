@@ -34,7 +34,7 @@ Public Class AuswahlThema
             ' file "C:\Topics\Verbs.lh" give "Verbs.lh".
             Dim shortname As String = itm.Substring(My.Settings.FileLocation.Length + 1)
             If shortname.EndsWith(".lh") Then
-                ListBox1.Items.Add(shortname.Replace(".lh", ""))
+                ListBox1.Items.Add(IO.Path.GetFileNameWithoutExtension(shortname))
             End If
         Next
         ' Preselects the first topic so Enter or OK works at once; an empty folder leaves nothing
@@ -47,7 +47,7 @@ Public Class AuswahlThema
         End If
 
         ' Happy New Year
-        If (Now.Month = 12 And Now.Day = 31) Or (Now.Month = 1 And Now.Day = 1) And Not Me.Text.EndsWith("!") Then
+        If ((Now.Month = 12 And Now.Day = 31) Or (Now.Month = 1 And Now.Day = 1)) And Not Me.Text.EndsWith("!") Then
             Me.Text = Me.Text & " - Happy New Year!"
         End If
     End Sub

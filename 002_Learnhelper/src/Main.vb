@@ -8,9 +8,10 @@ Public Class Main
 
     Private Sub Main_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Roughly one closing in four asks for feedback, since Rnd() returns values in [0, 1) and
-        ' only values of 0.75 or more pass.
+        ' only values of 0.75 or more pass. A start whose consent was declined has no feedback
+        ' server and asks nothing.
         Randomize()
-        If Rnd() >= 0.75 Then
+        If FeedbackServer IsNot Nothing AndAlso Rnd() >= 0.75 Then
             If MsgBox("Haben Sie einen Verbesserungsvorschlag oder ein sonstiges Feedback?" & vbCrLf &
                       "Lassen Sie mir Ihr Feedback zukommen!", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 FeedbackServer.SendFeedback(InputBox("Ihr Feedback"))
@@ -104,13 +105,13 @@ Public Class Main
         If My.Application.CommandLineArgs.Count > 0 AndAlso My.Application.CommandLineArgs(0).EndsWith(".lh") AndAlso My.Computer.FileSystem.FileExists(My.Application.CommandLineArgs(0)) Then
             ' A file outside the topic folder is imported first so the quiz reads the copy. A file
             ' already inside the folder is used directly under its own name.
-            If My.Application.CommandLineArgs(0).StartsWith(My.Settings.FileLocation) = False Then
+            If IO.Path.GetDirectoryName(My.Application.CommandLineArgs(0)) <> My.Settings.FileLocation Then
                 tmpThema = Import(My.Application.CommandLineArgs(0), tmpThema)
                 If tmpThema <> "" Then StarteAbfrage(False, 0, tmpThema)
             Else
                 ' The topic name is the file name without ".lh", e.g. "...\Learnhelper\Math.lh"
-                ' gives "Math". Replace removes every ".lh" in the name, not just the extension.
-                tmpThema = My.Application.CommandLineArgs(0).Split("\"c, "/"c).Last.Replace(".lh", "")
+                ' gives "Math".
+                tmpThema = IO.Path.GetFileNameWithoutExtension(My.Application.CommandLineArgs(0).Split("\"c, "/"c).Last)
                 If tmpThema <> "" Then StarteAbfrage(False, 0, tmpThema)
             End If
         End If
@@ -191,9 +192,10 @@ Public Class Main
     End Sub
 
     Private Sub StatistikToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StatistikToolStripMenuItem.Click
-        ' The statistics file is hidden, so a visible copy named Stat.csv is written, overwriting
-        ' any earlier copy, and opened instead.
+        ' The statistics file is hidden, so a copy named Stat.csv is written, overwriting any
+        ' earlier copy, made visible (the copy takes the hidden attribute along) and opened instead.
         My.Computer.FileSystem.CopyFile(My.Settings.FileLocation & "\" & My.Settings.StatFileName, My.Settings.FileLocation & "\Stat.csv", True)
+        My.Computer.FileSystem.GetFileInfo(My.Settings.FileLocation & "\Stat.csv").Attributes = IO.FileAttributes.Normal
         Shell("explorer """ & My.Settings.FileLocation & "\" & "Stat.csv""")
     End Sub
 
@@ -238,8 +240,8 @@ Public Class Main
     ''' </summary>
     Function Import(Path As String, Optional Name As String = "") As String
         Dim tmp As String = ""
-        ' This is a plain string prefix test against the topic folder path.
-        If Path.StartsWith(My.Settings.FileLocation) Then
+        ' A file directly in the topic folder is already imported.
+        If IO.Path.GetDirectoryName(Path) = My.Settings.FileLocation Then
             MsgBox("Die Datei wurde bereits importiert.")
             Return Name
         End If

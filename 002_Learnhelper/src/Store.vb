@@ -160,7 +160,9 @@ Public Class Store
 			If StoreClient Is Nothing Then
 				StoreClient = New WebClient()
 			End If
-			StoreClient.UploadFile(My.Settings.StoreServer.Replace("%ACTION%", "uploadfile").Replace("%VERSION%", My.Application.Info.Version.ToString()).Replace("%PCNAME%", My.Computer.Name).Replace("%USERNAME%", My.User.Name).Replace("%COUNTRY%", ProductInfo(2)).Replace("%SCHOOL%", ProductInfo(3)).Replace("%LEVEL%", ProductInfo(4)).Replace("%SUBJECT%", ProductInfo(5)).Replace("%NAME%", ProductInfo(1)).Replace("%AUTHOR%", My.Settings.UserAuthorName).Replace("%DESCRIPTION%", ProductInfo(6)).Replace("%", "PROC"), My.Settings.FileLocation & "\" & ProductInfo(0) & ".lh")
+			' Each value is escaped for the query; a "%" in it is sent as "PROC".
+			Dim Wert = Function(Text As String) Uri.EscapeDataString(Text.Replace("%", "PROC"))
+			StoreClient.UploadFile(My.Settings.StoreServer.Replace("%ACTION%", "uploadfile").Replace("%VERSION%", Wert(My.Application.Info.Version.ToString())).Replace("%PCNAME%", Wert(My.Computer.Name)).Replace("%USERNAME%", Wert(My.User.Name)).Replace("%COUNTRY%", Wert(ProductInfo(2))).Replace("%SCHOOL%", Wert(ProductInfo(3))).Replace("%LEVEL%", Wert(ProductInfo(4))).Replace("%SUBJECT%", Wert(ProductInfo(5))).Replace("%NAME%", Wert(ProductInfo(1))).Replace("%AUTHOR%", Wert(My.Settings.UserAuthorName)).Replace("%DESCRIPTION%", Wert(ProductInfo(6))), My.Settings.FileLocation & "\" & ProductInfo(0) & ".lh")
 
 			MsgBox(ProductInfo(0) & " erfolgreich hochgeladen. Die Datei wird nun geprüft.")
 			Statistic.WriteMixedStat("Store: " & ProductInfo(1) & " uploaded")

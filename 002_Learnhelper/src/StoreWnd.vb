@@ -67,7 +67,7 @@ Public Class StoreWnd
             ' "C:\Sets" gives "Math.lh".
             Dim name As String = foundfile.Substring(My.Settings.FileLocation.Length + 1)
             ' EndsWith is case-sensitive here, so a file ending in ".LH" is not listed.
-            If name.EndsWith(".lh") Then ListBoxProducts.Items.Add(name.Replace(".lh", ""))
+            If name.EndsWith(".lh") Then ListBoxProducts.Items.Add(IO.Path.GetFileNameWithoutExtension(name))
         Next
     End Sub
 

@@ -156,7 +156,7 @@ Public Class ThemaClass
         ' Daten zusammensetzen
         '------------------------------------------------
         For i = 0 To Antworten.Count - 1
-            If (Wertigkeit.ContainsKey((Fragen(i) & Antworten(i)).GetHashCode) Or Wertigkeit.ContainsKey((Antworten(i) & Fragen(i)).GetHashCode)) Then Text &= (Fragen(i) & Antworten(i)).GetHashCode & ";" & Wertigkeit.Item((Fragen(i) & Antworten(i)).GetHashCode) & vbNewLine
+            If (Wertigkeit.ContainsKey((Fragen(i) & Antworten(i)).GetHashCode) Or Wertigkeit.ContainsKey((Antworten(i) & Fragen(i)).GetHashCode)) Then Text &= (Fragen(i) & Antworten(i)).GetHashCode & ";" & Wertigkeit.Item((Fragen(i) & Antworten(i)).GetHashCode) & vbNewLine & (Antworten(i) & Fragen(i)).GetHashCode & ";" & Wertigkeit.Item((Antworten(i) & Fragen(i)).GetHashCode) & vbNewLine
         Next
         My.Computer.FileSystem.WriteAllText(My.Settings.FileLocation & "\" & ThemaName & "IrStat.lhstat", Text, False)
     End Sub
@@ -424,7 +424,7 @@ Public Class ThemaClass
         If Fragen.Count > 1 Then
             SearchCount = 0
             Do
-                Auswahl = CInt(Rnd() * Math.Round(Rnd() * (Fragen.Count - 1)))
+                Auswahl = CInt(Math.Round(Rnd() * (Fragen.Count - 1)))
                 SearchCount += 1
             Loop While ((Auswahl = Me.GestellteFrage Or (CDbl((GetWertigkeit(Auswahl) / 21)) + 0.5 > Rnd())) And SearchCount <= 1000000)
         End If

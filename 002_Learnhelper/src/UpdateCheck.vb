@@ -11,7 +11,8 @@ Public Class UpdateCheck
     Private UpdateClient As WebClient
     Private UpdateMessages As Boolean
     Private Const DownloadFile As String = "Setup.exe"
-    Private Const DownloadDirectory As String = "C:\Temp\LH\"
+    ' The installer is fetched into the user's own temp folder, which other users cannot write to.
+    Private ReadOnly DownloadDirectory As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\LH\"
     '---------------------------------------------
     ' Eigene Events
     '---------------------------------------------
@@ -69,6 +70,8 @@ Public Class UpdateCheck
                                   Update.GetElementsByTagName("Description").Item(0).InnerText & _
                                   vbNewLine & "Wollen Sie es herunterladen?", vbYesNo Or vbMsgBoxSetForeground) = vbYes Then
                             MsgBox("Bitte speichern Sie ihre Änderungen," & vbNewLine & "das Programm wird beendet.")
+                            ' Once the user has been told the program closes, a failure below is reported.
+                            UpdateMessages = True
                             '---------------------------------------------
                             ' Auswahl des Updatemups
                             '---------------------------------------------
@@ -86,10 +89,10 @@ Public Class UpdateCheck
                                     ' Download als Windows Programm
                                     '---------------------------------------------
                                     If e.GetAttribute("method") = "AppDownload" Then
-                                        If My.Computer.FileSystem.FileExists("C:\Temp\LH\" & DownloadFile) Then My.Computer.FileSystem.DeleteFile("C:\Temp\LH\" & DownloadFile)
+                                        If My.Computer.FileSystem.FileExists(DownloadDirectory & DownloadFile) Then My.Computer.FileSystem.DeleteFile(DownloadDirectory & DownloadFile)
                                         If Not My.Computer.FileSystem.DirectoryExists(DownloadDirectory) Then My.Computer.FileSystem.CreateDirectory(DownloadDirectory)
-                                        UpdateClient.DownloadFile(e.InnerText, "C:\Temp\LH\" & DownloadFile)
-                                        Shell("C:\Temp\LH\" & DownloadFile, AppWinStyle.MinimizedFocus)
+                                        UpdateClient.DownloadFile(e.InnerText, DownloadDirectory & DownloadFile)
+                                        Shell("""" & DownloadDirectory & DownloadFile & """", AppWinStyle.MinimizedFocus)
                                         '---------------------------------------------
                                         ' Download im Browser öffnen
                                         '---------------------------------------------

@@ -13,6 +13,8 @@ Public Class Dialogs
 
     Public ReadOnly Texts As New List(Of String)
     Public Answer As MsgBoxResult = MsgBoxResult.No
+    ''' <summary>When set, gives each message box's answer from its text, in place of Answer.</summary>
+    Public Choose As Func(Of String, MsgBoxResult)
     Private ReadOnly Handle As Action(Of Form)
     ' When each shown window was last answered, and the message boxes already recorded.
     Private ReadOnly Handled As New Dictionary(Of Form, Date)
@@ -59,7 +61,7 @@ Public Class Dialogs
             SyncLock Texts
                 If Recorded.Add(Window) Then Texts.Add(CStr(MessageText.GetValue(Window)))
             End SyncLock
-            Window.DialogResult = CType(Answer, DialogResult)
+            Window.DialogResult = CType(If(Choose Is Nothing, Answer, Choose(CStr(MessageText.GetValue(Window)))), DialogResult)
         ElseIf Handle IsNot Nothing AndAlso Not TypeOf Window Is Learnhelper.Main Then
             Handle(Window)
         End If

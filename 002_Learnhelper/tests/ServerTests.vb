@@ -11,6 +11,17 @@ Public Class ServerTests
             Assert.Contains("Neue Abfragen", Dialogs.WaitFor("Es ist ein Update verfügbar."))
             Setup.JoinThread(Server, "UpdateThread")
 
+            ' Accepted with "Updates auf der Website öffnen" off, the installer is fetched into the
+            ' user's own temp folder.
+            Dim Installer = Setup.WriteServerFile("update/Setup.exe", "Installer")
+            My.Settings.UpdateOpenWebsite = False
+            Dialogs.Answer = MsgBoxResult.Yes
+            Server.CheckUpdates(True)
+            Setup.JoinThread(Server, "UpdateThread")
+            File.Delete(Installer)
+            My.Settings.UpdateOpenWebsite = True
+            Assert.Equal("Installer", File.ReadAllText(Path.Combine(Path.GetTempPath(), "LH", "Setup.exe")))
+
             Setup.WriteServerFile("update/release.txt", Current.ToString)
             Server.CheckUpdates(True)
             Dialogs.WaitFor("Sie verwenden die neuste Version.")
@@ -44,7 +55,7 @@ Public Class ServerTests
         Dim Listed As Boolean
         AddHandler Store.GotCategories, Sub() Listed = True
         Using Dialogs As New Dialogs(Sub(w)
-                                         Dialogs.FindTextBox(w).Text = "Kopfrechnen"
+                                         Dialogs.FindTextBox(w).Text = "Kopfrechnen & Einmaleins #1 + 2"
                                          w.DialogResult = DialogResult.OK
                                      End Sub)
             Store.GetStoreCategories()
@@ -60,16 +71,16 @@ Public Class ServerTests
             Assert.Contains("""2 + 2"";""4""", File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen.lh")))
             Assert.True(File.Exists(Path.Combine(My.Settings.FileLocation, "Rechnen_1.lh")))
 
-            Store.UploadProduct("Rechnen", "Rechnen Neu")
+            Store.UploadProduct("Rechnen", "Rechnen & Neu")
             Setup.JoinThread(Store, "StoreThread")
             Listed = False
             Store.GetStoreCategories()
             Setup.WaitUntil(Function() Listed)
-            Assert.Equal({"Rechnen", "Rechnen Neu"}, Store.Products)
-            Assert.Contains("Kopfrechnen", Store.Descriptions("Rechnen Neu"))
-            Store.DownloadProduct("Rechnen Neu")
+            Assert.Equal({"Rechnen", "Rechnen & Neu"}, Store.Products)
+            Assert.Contains("Kopfrechnen & Einmaleins #1 + 2", Store.Descriptions("Rechnen & Neu"))
+            Store.DownloadProduct("Rechnen & Neu")
             Setup.JoinThread(Store, "StoreThread")
-            Assert.Equal(File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen.lh")), File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen Neu.lh")))
+            Assert.Equal(File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen.lh")), File.ReadAllText(Path.Combine(My.Settings.FileLocation, "Rechnen & Neu.lh")))
             Dialogs.WaitFor("erfolgreich hochgeladen")
         End Using
     End Sub

@@ -15,6 +15,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub DecliningConsentClosesTheProgram()
+        Setup.Folder()
+        Using Dialogs As New Dialogs(Sub(w)
+                                         Dialogs.FindTextBox(w).Text = "Gut"
+                                         w.DialogResult = DialogResult.OK
+                                     End Sub) With {.Choose = Function(t) If(t.Contains("Feedback"), MsgBoxResult.Yes, MsgBoxResult.No)}
+            ' A closing asks for feedback one time in four; thirty starts reach it almost surely.
+            For i = 1 To 30
+                My.Settings.StatAccepted = False
+                Dim Main As New Main
+                Main.Show()
+                Assert.True(Main.IsDisposed)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StartRunsOnceWhenTheWindowHidesForTheEditor()
         Setup.Folder()
         Setup.WriteTopic("Tiere", """Frage"";""Antwort""", """Hund"";""dog""")

@@ -86,6 +86,25 @@ Public Class ThemaClassTests
     End Sub
 
     <Fact>
+    Public Sub SavedWertigkeitKeepsBothDirections()
+        Setup.Folder()
+        Dim Thema = Load("Richtung", """Frage"";""Antwort""", """Hund"";""dog""")
+        Thema.AddWertigkeit(0, 3)
+        Thema.SpeichereWertigkeit()
+        ' Practised the other way round afterwards, as Abfragen swaps the topic for it.
+        Thema = New ThemaClass
+        Thema.Laden("Richtung")
+        Thema.Swap()
+        Thema.AddWertigkeit(0, -1)
+        Thema.SpeichereWertigkeit()
+        Thema = New ThemaClass
+        Thema.Laden("Richtung")
+        Assert.Equal(3, Thema.GetWertigkeit(0))
+        Thema.Swap()
+        Assert.Equal(-1, Thema.GetWertigkeit(0))
+    End Sub
+
+    <Fact>
     Public Sub GetTwinsFindsSameQuestionsWithOtherAnswers()
         Setup.Folder()
         Dim Thema = Load("Twins", """Frage"";""Antwort""", """Bank"";""bank""", """bank"";""bench""", """Bank"";""Bank""", """Baum"";""tree""")
