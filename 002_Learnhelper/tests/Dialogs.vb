@@ -58,10 +58,11 @@ Public Class Dialogs
         If Not Window.Visible Then Exit Sub
         Dim MessageText = Window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         If MessageText IsNot Nothing Then
+            Dim Text = CStr(MessageText.GetValue(Window))
             SyncLock Texts
-                If Recorded.Add(Window) Then Texts.Add(CStr(MessageText.GetValue(Window)))
+                If Recorded.Add(Window) Then Texts.Add(Text)
             End SyncLock
-            Window.DialogResult = CType(If(Choose Is Nothing, Answer, Choose(CStr(MessageText.GetValue(Window)))), DialogResult)
+            Window.DialogResult = CType(If(Choose Is Nothing, Answer, Choose(Text)), DialogResult)
         ElseIf Handle IsNot Nothing AndAlso Not TypeOf Window Is Learnhelper.Main Then
             Handle(Window)
         End If
