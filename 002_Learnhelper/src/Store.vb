@@ -147,15 +147,15 @@ Public Class Store
 	''' <param name="Name">Name, Name des Produkts</param>
 	Public Sub UploadProduct(Product As String, Name As String)
 		If StoreThread Is Nothing Then
-			StoreThread = New Threading.Thread(AddressOf UploadPrdoductStart)
+			StoreThread = New Threading.Thread(AddressOf UploadProductStart)
 		End If
 		If Not StoreThread.IsAlive Then
 			StoreThread = Nothing
-			StoreThread = New Threading.Thread(AddressOf UploadPrdoductStart)
+			StoreThread = New Threading.Thread(AddressOf UploadProductStart)
 			StoreThread.Start(New String() {Product, Name, Country, School, Level, Subject, InputBox("Beschreibung der Datei" & vbNewLine & "bzw. Bemerkung für die Überprüfungsstelle")})
 		End If
 	End Sub
-	Private Sub UploadPrdoductStart(ProductInfo As String())
+	Private Sub UploadProductStart(ProductInfo As String())
 		Try
 			If StoreClient Is Nothing Then
 				StoreClient = New WebClient()

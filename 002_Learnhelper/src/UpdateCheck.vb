@@ -47,7 +47,7 @@ Public Class UpdateCheck
         Dim Update As XmlElement
         Dim Content As XmlNodeList
         Dim Downloads As String
-        Dim Handeld As Boolean
+        Dim Handled As Boolean
         If UpdateClient Is Nothing Then UpdateClient = New WebClient
         Try
             '---------------------------------------------
@@ -76,7 +76,7 @@ Public Class UpdateCheck
                             ' Auswahl des Updatemups
                             '---------------------------------------------
                             Content = Update.GetElementsByTagName("Download")
-                            Handeld = False
+                            Handled = False
                             Downloads = "BrowserDownload"
                             If My.Settings.UpdateOpenWebsite Then
                                 Downloads = "OpenBroswer"
@@ -99,19 +99,19 @@ Public Class UpdateCheck
                                     Else
                                         Shell("explorer """ & e.InnerText.Replace("""", "") & """", AppWinStyle.MinimizedFocus)
                                     End If
-                                    Handeld = True
+                                    Handled = True
                                 End If
                             Next
-                            If Not Handeld Then
+                            If Not Handled Then
                                 Downloads = "OpenBrowser"
                                 For Each e As XmlElement In Content
                                     If e.GetAttribute("method") = Downloads Then
                                         Shell("explorer """ & e.InnerText.Replace("""", "") & """", AppWinStyle.MinimizedFocus)
-                                        Handeld = True
+                                        Handled = True
                                     End If
                                 Next
                             End If
-                            If Not Handeld Then Shell("explorer """ & Update.GetElementsByTagName("Download").Item(0).InnerText.Replace("""", "") & """", AppWinStyle.MinimizedFocus)
+                            If Not Handled Then Shell("explorer """ & Update.GetElementsByTagName("Download").Item(0).InnerText.Replace("""", "") & """", AppWinStyle.MinimizedFocus)
                             RaiseEvent CloseWindowEvent()
                         End If
                     Else
