@@ -185,7 +185,7 @@ Public Class Abfragen
         End If
     End Function
 
-    Private Sub AbfragenNormal_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Abfragen_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not BeendenGewollt Then
             ' The Enter or Escape that dismisses this prompt would otherwise reach KeyUp as an
             ' answer or a close. FensterOffen suppresses that, and the next key release starts
@@ -195,7 +195,7 @@ Public Class Abfragen
         End If
     End Sub
 
-    Private Sub AbfragenNormal_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+    Private Sub Abfragen_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         ' The form receives keys first because KeyPreview is on. Enter checks the answer from any
         ' control.
         If Not FensterOffen Then
@@ -245,7 +245,7 @@ Public Class Abfragen
         End Select
     End Sub
 
-    Private Sub AbfragenNormal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Abfragen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         BeendenGewollt = False
         FensterOffen = False
 

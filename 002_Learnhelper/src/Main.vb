@@ -171,7 +171,7 @@ Public Class Main
         End If
     End Sub
 
-    Private Sub OptionenToolStripMenuItem_Click_1(sender As System.Object, e As System.EventArgs) Handles OptionenToolStripMenuItem.Click
+    Private Sub OptionenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles OptionenToolStripMenuItem.Click
         Options.Zeige()
         ' An option-statistics row is appended every time the options dialog closes, changed or
         ' not.

@@ -1,6 +1,6 @@
 Public NotInheritable Class SplashScreen
 
-    Private Sub SplashScreen1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SplashScreen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Legen Sie Text der Anzeige des Textes in die verschiedenen Labels.

@@ -25,7 +25,7 @@ Public Class StoreWnd
         End If
     End Sub
 
-    Public Sub FillComboBoxes_Done() Handles StoreServer.GotCategories
+    Public Sub StoreServer_GotCategories() Handles StoreServer.GotCategories
         ' Invoke runs the update on the thread that owns the controls, so this handler also works
         ' if GotCategories is raised from another thread.
         Me.Invoke(New NoArgs(AddressOf FillComboBoxesDone))
