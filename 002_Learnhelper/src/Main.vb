@@ -4,7 +4,6 @@ Public Class Main
     Dim StatisticServer As Statistic
     Private WithEvents BriefingServer As Briefing
     Dim FeedbackServer As Feedback
-    Const NoServer As Boolean = False
 
     Private Sub Main_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Roughly one closing in four asks for feedback, since Rnd() returns values in [0, 1) and
@@ -221,7 +220,6 @@ Public Class Main
     ''' test. An empty ThemaName lets the user pick a topic.
     ''' </summary>
     Sub StarteAbfrage(MultipleChoice As Boolean, InterrogationMode As Integer, Optional ThemaName As String = "")
-        Dim tmp As String = ""
         If ThemaName <> "" Then
             tmpThema = ThemaName
         Else
@@ -239,7 +237,6 @@ Public Class Main
     ''' topic folder, and "" when the user cancels the name prompt or declines to overwrite.
     ''' </summary>
     Function Import(Path As String, Optional Name As String = "") As String
-        Dim tmp As String = ""
         ' A file directly in the topic folder is already imported.
         If IO.Path.GetDirectoryName(Path) = My.Settings.FileLocation Then
             MsgBox("Die Datei wurde bereits importiert.")
@@ -252,7 +249,7 @@ Public Class Main
         If Name <> "" Then
             'Wenn die lh-Datei bereits vorhanden ist
             If My.Computer.FileSystem.FileExists(My.Settings.FileLocation & "\" & Name & ".lh") Then
-                If MsgBox("Wollen Sie die Datei überschreiben?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return tmp
+                If MsgBox("Wollen Sie die Datei überschreiben?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Return ""
                 If My.Computer.FileSystem.GetFileInfo(My.Settings.FileLocation & "\" & Name & ".lh").IsReadOnly Then My.Computer.FileSystem.GetFileInfo(My.Settings.FileLocation & "\" & Name & ".lh").IsReadOnly = False
             End If
             ' After copying, the topic is loaded and saved again through ThemaClass under its new
@@ -295,11 +292,8 @@ Public Class Main
         Me.Invoke(New SetIntervalDelegate(AddressOf SetInterval), Interval)
     End Sub
 
-    ''' <summary>
-    ''' The parameter is untyped (Object), so CInt converts the value before it is assigned.
-    ''' </summary>
-    Private Sub SetInterval(Interval)
-        Timer1.Interval = CInt(Interval)
+    Private Sub SetInterval(ByVal Interval As Integer)
+        Timer1.Interval = Interval
     End Sub
 
     ''' <summary>

@@ -4,7 +4,6 @@ Public Class Store
 
 	Dim StoreThread As Threading.Thread
 	Dim StoreClient As WebClient
-	Dim StatisticServer As Statistic
 
 	Public Country As String = My.Settings.UserCountry
 	Public School As String = My.Settings.UserSchool

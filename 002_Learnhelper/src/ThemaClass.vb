@@ -229,7 +229,7 @@ Public Class ThemaClass
         '------------------------------------------------
         ' Vorherige Datei löschen
         '------------------------------------------------
-        If My.Computer.FileSystem.FileExists(My.Settings.FileLocation & "\" & ThemaName & "" & "Falsch" & DateTime.Now.ToString & ".lh") Then My.Computer.FileSystem.DeleteFile(My.Settings.FileLocation & "\" & ThemaName & "" & "Falsch" & DateTime.Now.ToString & ".lh")
+        If My.Computer.FileSystem.FileExists(My.Settings.FileLocation & "\" & ThemaName & "Falsch" & DateTime.Now.ToString & ".lh") Then My.Computer.FileSystem.DeleteFile(My.Settings.FileLocation & "\" & ThemaName & "Falsch" & DateTime.Now.ToString & ".lh")
         '------------------------------------------------
         ' Standart Variablen
         '------------------------------------------------
@@ -245,7 +245,7 @@ Public Class ThemaClass
         '------------------------------------------------
         ' Schreiben und Ende
         '------------------------------------------------
-        My.Computer.FileSystem.WriteAllText(My.Settings.FileLocation & "\" & ThemaName & "" & "Falsch" & DateTime.Now.ToFileTime & ".lh", Text, True)
+        My.Computer.FileSystem.WriteAllText(My.Settings.FileLocation & "\" & ThemaName & "Falsch" & DateTime.Now.ToFileTime & ".lh", Text, True)
     End Sub
 
     '------------------------------------------------
@@ -393,7 +393,7 @@ Public Class ThemaClass
         Do
             GestellteFrage = CInt(Math.Round((Rnd() * (Fragen.Count - 1))))
             SearchCount += 1
-        Loop Until ((CDbl((GetWertigkeit(GestellteFrage) / 21)) + 0.5 < Rnd()) And                                             ' Wertigkeit ist hoch genug
+        Loop Until ((GetWertigkeit(GestellteFrage) / 21 + 0.5 < Rnd()) And                                             ' Wertigkeit ist hoch genug
                     ((Not (LetzteFrage = GestellteFrage) Or (NumGestellteFragen = (Fragen.Count - 1))) And                    ' Nicht die gleiche Frage wie die letzt gestellte
                      (Not (Me.GestellteFragen.Contains(GestellteFrage)) Or (Me.FalscheAntworten.Contains(GestellteFrage)) Or (GetWertigkeit(GestellteFrage) < -2))) Or SearchCount > 1000000) 'Noch nicht gestellt oder falsch beantwortet
         If GestellteFragen.Contains(GestellteFrage) Then
@@ -426,7 +426,7 @@ Public Class ThemaClass
             Do
                 Auswahl = CInt(Math.Round(Rnd() * (Fragen.Count - 1)))
                 SearchCount += 1
-            Loop While ((Auswahl = Me.GestellteFrage Or (CDbl((GetWertigkeit(Auswahl) / 21)) + 0.5 > Rnd())) And SearchCount <= 1000000)
+            Loop While ((Auswahl = Me.GestellteFrage Or (GetWertigkeit(Auswahl) / 21 + 0.5 > Rnd())) And SearchCount <= 1000000)
         End If
         Return Auswahl
     End Function

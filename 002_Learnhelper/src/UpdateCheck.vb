@@ -77,7 +77,6 @@ Public Class UpdateCheck
                             '---------------------------------------------
                             Content = Update.GetElementsByTagName("Download")
                             Handled = False
-                            Downloads = "BrowserDownload"
                             If My.Settings.UpdateOpenWebsite Then
                                 Downloads = "OpenBroswer"
                             Else
