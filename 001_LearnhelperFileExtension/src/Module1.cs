@@ -5,7 +5,6 @@ using System.Windows.Forms;
 
 namespace LearnhelperFileExtension
 {
-    [Microsoft.VisualBasic.CompilerServices.StandardModule]
     internal sealed class Module1
     {
         [STAThread]
@@ -14,7 +13,7 @@ namespace LearnhelperFileExtension
             RegistryKey newKey;
 
             // Create LHFile registry key
-            newKey = LearnhelperFileExtension.My.MyProject.Computer.Registry.ClassesRoot.CreateSubKey("LHFile");
+            newKey = My.MyProject.Computer.Registry.ClassesRoot.CreateSubKey("LHFile");
             newKey.SetValue("", "Learnhelper-Datei"); // Do NOT translate this line
             newKey.Close();
 
