@@ -44,7 +44,7 @@ Public Class ThemaClass
         ' Variablen für Daten
         '---------------------------------------------------------
         Dim Strings() As String ' Lesedatei in Zeilen
-        Dim letzte As String = ""
+        Dim Quote As String = ""
         Dim Line() As String
         Dim i As Integer
         '---------------------------------------------------------
@@ -84,16 +84,16 @@ Public Class ThemaClass
             '---------------------------------------------------------
             ' Variabele Zeilenformate lesen
             '---------------------------------------------------------
-            letzte = ""
-            If Strings(Strings.Length - 1).Substring(0, 1) = """" Then letzte = """"
+            Quote = ""
+            If Strings(Strings.Length - 1).Substring(0, 1) = """" Then Quote = """"
             '-------------------------------------------------
             ' die Werte den listen zuweisen
             '-------------------------------------------------
             For Each s In Strings
                 If Not s.ToLower.StartsWith("<meta>") Then
-                    Line = s.Split(New String() {letzte & ";" & letzte, letzte & "," & letzte}, StringSplitOptions.None)
-                    Fragen.Add(Line(0).Substring(letzte.Length))
-                    Antworten.Add(Line(1).Substring(0, Line(1).Length - letzte.Length))
+                    Line = s.Split(New String() {Quote & ";" & Quote, Quote & "," & Quote}, StringSplitOptions.None)
+                    Fragen.Add(Line(0).Substring(Quote.Length))
+                    Antworten.Add(Line(1).Substring(0, Line(1).Length - Quote.Length))
                 End If
             Next
             '---------------------------------------------------------
@@ -107,7 +107,7 @@ Public Class ThemaClass
                 '-------------------------------------------------
                 ' Variablen
                 '-------------------------------------------------
-                Dim x() As String
+                Dim Fields() As String
                 '-------------------------------------------------
                 ' Jede Zeile einlesen
                 '-------------------------------------------------
@@ -115,8 +115,8 @@ Public Class ThemaClass
                     '-------------------------------------------------
                     ' aufspliten und eintragen
                     '-------------------------------------------------
-                    x = line1.Split(New Char() {";"c}, StringSplitOptions.None)
-                    If Not Wertigkeit.ContainsKey(Int32.Parse(x(0))) Then Wertigkeit.Add(Int32.Parse(x(0)), Int32.Parse(x(1)))
+                    Fields = line1.Split(New Char() {";"c}, StringSplitOptions.None)
+                    If Not Wertigkeit.ContainsKey(Int32.Parse(Fields(0))) Then Wertigkeit.Add(Int32.Parse(Fields(0)), Int32.Parse(Fields(1)))
                 Next
             End If
             '---------------------------------------------------------
